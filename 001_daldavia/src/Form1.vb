@@ -19,7 +19,7 @@ Public Class Form1
             ByVal acc As Integer,
             ByRef phtok As IntPtr) As Boolean
     Friend Declare Function LookupPrivilegeValue Lib "advapi32.dll" Alias _
-           "LookupPrivilegeValue" (ByVal host As String,
+           "LookupPrivilegeValue" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal host As String,
            ByVal name As String,
            ByRef pluid As Long) As Boolean
     Friend Declare Function AdjustTokenPrivileges Lib "advapi32.dll" Alias _
@@ -153,6 +153,8 @@ Public Class Form1
         ' With a password set, the dialog handles the cancelling and nothing below runs.
         If 复选框2.Checked = True Then '选中才会跳出窗口，否则会被直接取消
             密码检查.ShowDialog()
+            ' Mono re-enables the forms a dialog disabled only when it closes; this one only hides.
+            Me.Enabled = True
         Else
             定时关机定时器.Enabled = False
             关机按钮.Enabled = True

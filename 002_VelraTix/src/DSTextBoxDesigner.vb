@@ -18,4 +18,14 @@ Public Class DSTextBoxDesigner
         ' name "TextBox1". Runs after base initialization has bound the component.
         EnableDesignMode(MyControl.TB, "TextBox1")
     End Sub
+
+    ''' <summary>
+    ''' Keeps the properties listed in FilterAttributes off the designer's property list.
+    ''' </summary>
+    Protected Overrides Sub PreFilterProperties(properties As IDictionary)
+        MyBase.PreFilterProperties(properties)
+        For Each PropertyName As String In FilterAttributes
+            properties.Remove(PropertyName)
+        Next
+    End Sub
 End Class

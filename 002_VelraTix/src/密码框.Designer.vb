@@ -1,0 +1,50 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class 密码框
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TB = New System.Windows.Forms.TextBox()
+        Me.SuspendLayout()
+        '
+        'TB
+        '
+        Me.TB.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TB.Location = New System.Drawing.Point(0, 0)
+        Me.TB.Name = "TB"
+        Me.TB.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
+        Me.TB.Size = New System.Drawing.Size(120, 21)
+        Me.TB.TabIndex = 0
+        '
+        '密码框
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.TB)
+        Me.Name = "密码框"
+        Me.Size = New System.Drawing.Size(120, 21)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents TB As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,4 @@
+<Designer(GetType(DSTextBoxDesigner))>
+Public Class 密码框
+
+End Class
