@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class Form1Tests
 
     '延时60秒关机，给了 密码 就先设定密码
