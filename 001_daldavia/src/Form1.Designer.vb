@@ -173,7 +173,7 @@ Partial Class Form1
         Me.密码文本框.ForeColor = System.Drawing.SystemColors.WindowText
         Me.密码文本框.Location = New System.Drawing.Point(86, 142)
         Me.密码文本框.MaxLength = 12
-        Me.密码文本框.Multiline = True
+        Me.密码文本框.Multiline = False
         Me.密码文本框.Name = "密码文本框"
         Me.密码文本框.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
         Me.密码文本框.Size = New System.Drawing.Size(87, 18)

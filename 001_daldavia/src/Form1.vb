@@ -32,6 +32,8 @@ Public Class Form1
     Friend Declare Function ExitWindowsEx Lib "user32.dll" Alias _
            "ExitWindowsEx" (ByVal flg As Integer,
            ByVal rea As Integer) As Boolean
+    Friend Declare Function CloseHandle Lib "kernel32.dll" Alias _
+           "CloseHandle" (ByVal h As IntPtr) As Boolean
 
     Friend Const SE_PRIVILEGE_ENABLED As Integer = &H2
     Friend Const TOKEN_QUERY As Integer = &H8
@@ -62,6 +64,7 @@ Public Class Form1
         ' Length 0 with two null pointers asks for no copy of the previous privilege state.
         sht = AdjustTokenPrivileges(htok, False, tkp, 0,
                          IntPtr.Zero, IntPtr.Zero)
+        CloseHandle(htok)
         sht = ExitWindowsEx(flg, 0)
     End Sub
     Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -243,7 +246,7 @@ Public Class Form1
         剩余文本框.Text -= 1
         ' The action runs only after the count drops below zero. A start value of 3 shows 2, 1, 0,
         ' -1 and fires on the fourth tick, about 4 seconds later.
-        Do While 剩余文本框.Text < 0
+        If 剩余文本框.Text < 0 Then
             Select Case 判断     '这个是判断到底关机、注销、还是重启
                 Case "关机"
                     ' 12 is EWX_POWEROFF (8) Or EWX_FORCE (4). Below, 4 is EWX_LOGOFF (0) Or
@@ -256,7 +259,7 @@ Public Class Form1
                     DoExitWin(6)  '6 = forced reboot 强制重启.
             End Select
             定时关机定时器.Enabled = False '不加此，会造成无限关机
-        Loop
+        End If
     End Sub
     Private Sub 电脑空闲定时器_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 电脑空闲定时器.Tick
         系统日期 = Format(Now(), "yyyy年MM月dd日")

@@ -79,7 +79,7 @@ Partial Class 密码检查
         Me.密码文本框.Font = New System.Drawing.Font("宋体", 7.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.密码文本框.Location = New System.Drawing.Point(8, 56)
         Me.密码文本框.MaxLength = 12
-        Me.密码文本框.Multiline = True
+        Me.密码文本框.Multiline = False
         Me.密码文本框.Name = "密码文本框"
         Me.密码文本框.PasswordChar = Global.Microsoft.VisualBasic.ChrW(9679)
         Me.密码文本框.Size = New System.Drawing.Size(98, 18)

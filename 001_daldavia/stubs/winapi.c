@@ -38,3 +38,5 @@ int ExitWindowsEx(int flags, int reason) {
     fflush(stdout);
     _exit(0);
 }
+
+int CloseHandle(void *handle) { return 1; }

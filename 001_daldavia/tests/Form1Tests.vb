@@ -18,13 +18,20 @@ Public Class Form1Tests
                End Sub
     End Function
 
-    Private Shared Function 时钟画面(窗体 As Form1) As Byte()
-        Dim 时钟 = 窗体.可调时钟1
-        Using 图 As New Bitmap(时钟.Width, 时钟.Height), 流 As New IO.MemoryStream
-            时钟.DrawToBitmap(图, 时钟.ClientRectangle)
+    Private Shared Function 画面(控件 As Control) As Byte()
+        Using 图 As New Bitmap(控件.Width, 控件.Height), 流 As New IO.MemoryStream
+            控件.DrawToBitmap(图, 控件.ClientRectangle)
             图.Save(流, Imaging.ImageFormat.Png)
             Return 流.ToArray()
         End Using
+    End Function
+
+    '框里先后输入两个一样长的密码时的画面；密码遮住了，两幅就一样
+    Private Shared Function 密码画面(框 As TextBox) As Byte()()
+        Return {"abc", "xyz"}.Select(Function(密码)
+                                        框.Text = 密码
+                                        Return 画面(框)
+                                    End Function).ToArray()
     End Function
 
     Private Shared Sub 鼠标(时钟 As 可调时钟, 事件 As String, P As PointF)
@@ -41,11 +48,11 @@ Public Class Form1Tests
     Public Sub 窗口打开后每秒刷新当前时间和时钟()
         Dim 窗体 = 打开新窗体()
         Dim 画面1 As Byte() = Nothing
-        运行(Sub() 画面1 = 时钟画面(窗体))
+        运行(Sub() 画面1 = 画面(窗体.可调时钟1))
         Threading.Thread.Sleep(1500)
         运行(Sub()
                Assert.StartsWith(Format(Now, "yyyy年MM月dd日"), 窗体.当前时间文本框.Text)
-               Assert.NotEqual(画面1, 时钟画面(窗体))
+               Assert.NotEqual(画面1, 画面(窗体.可调时钟1))
            End Sub)
     End Sub
 
@@ -117,7 +124,11 @@ Public Class Form1Tests
     <Fact>
     Public Sub 有密码时要输对密码才取消()
         Dim 窗体 = 打开新窗体()
+        Dim 对话框画面 As Byte()() = Nothing
         Dim 消息 = 运行并应答(Sub()
+                              窗体.复选框2.Checked = True
+                              Dim 主窗画面 = 密码画面(窗体.密码文本框)
+                              Assert.Equal(主窗画面(0), 主窗画面(1))
                               开始延时任务(窗体, "abc")
                               窗体.取消定时按钮.PerformClick()
                               Assert.Equal("60", 窗体.剩余文本框.Text)
@@ -126,8 +137,12 @@ Public Class Form1Tests
                               Assert.False(窗体.定时关机定时器.Enabled)
                               Assert.False(窗体.复选框2.Checked)
                           End Sub,
-                          Sub(对话框) 对话框.Button2.PerformClick(), 输入("x"), 输入("abc"))
+                          Sub(对话框)
+                              对话框画面 = 密码画面(对话框.密码文本框)
+                              对话框.Button2.PerformClick()
+                          End Sub, 输入("x"), 输入("abc"))
         Assert.Equal({"密码错误！您还有3次机会重新输入", "您已经取消任务"}, 消息)
+        Assert.Equal(对话框画面(0), 对话框画面(1))
     End Sub
 
     <Fact>
