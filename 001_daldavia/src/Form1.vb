@@ -267,12 +267,12 @@ Public Class Form1
         当前时间文本框.Text = 系统日期 & "   " & 系统时间
         ' While the mouse is over the clock, the per-second refresh leaves its hands alone so they
         ' don't fight the user's drag.
-        If sftz = False Then
+        If 鼠标在时钟上 = False Then
             可调时钟1.设置时间(Now)
         End If
     End Sub
 
-    Private sftz As Boolean = False
+    Private 鼠标在时钟上 As Boolean = False
 
     ''' <summary>
     ''' Dragging the clock hands writes the time into the time picker, which 计算剩余时间 reads.
@@ -282,10 +282,10 @@ Public Class Form1
     End Sub
 
     Private Sub 可调时钟1_MouseEnter(sender As Object, e As EventArgs) Handles 可调时钟1.MouseEnter
-        sftz = True
+        鼠标在时钟上 = True
     End Sub
 
     Private Sub 可调时钟1_MouseLeave(sender As Object, e As EventArgs) Handles 可调时钟1.MouseLeave
-        sftz = False
+        鼠标在时钟上 = False
     End Sub
 End Class
