@@ -249,14 +249,12 @@ Public Class Form1
         If 剩余文本框.Text < 0 Then
             Select Case 判断     '这个是判断到底关机、注销、还是重启
                 Case "关机"
-                    ' 12 is EWX_POWEROFF (8) Or EWX_FORCE (4). Below, 4 is EWX_LOGOFF (0) Or
-                    ' EWX_FORCE, and 6 is EWX_REBOOT (2) Or EWX_FORCE. Forcing closes other
-                    ' programs without asking them.
-                    DoExitWin(12) '12 = forced poweroff system 强制关闭系统.
+                    ' Forcing closes other programs without asking them.
+                    DoExitWin(EWX_POWEROFF Or EWX_FORCE) 'forced poweroff system 强制关闭系统.
                 Case "注销"
-                    DoExitWin(4)  '4 = forced logoff 强制注销.
+                    DoExitWin(EWX_LOGOFF Or EWX_FORCE)  'forced logoff 强制注销.
                 Case "重启"
-                    DoExitWin(6)  '6 = forced reboot 强制重启.
+                    DoExitWin(EWX_REBOOT Or EWX_FORCE)  'forced reboot 强制重启.
             End Select
             定时关机定时器.Enabled = False '不加此，会造成无限关机
         End If
