@@ -183,7 +183,7 @@ Public Class Form1
             剩余文本框.Text = 0
             剩余时间标签.Text = "剩余时间(秒)"
             ' Resetting the count to 0 above is what lets the form close again.
-            MsgBox("您已经取消任务", 0, "定时关机") '很关键一点，全部清零
+            MsgBox("您已经取消任务", vbOKOnly, "定时关机") '很关键一点，全部清零
         End If
     End Sub
     Private Sub 计算剩余时间()
@@ -217,7 +217,7 @@ Public Class Form1
             Else
                 剩余时间标签.Text = "剩余时间(秒)"
                 剩余文本框.Text = 0
-                MsgBox("您的时间设置有误，请重新设置！", 0, "定时关机")
+                MsgBox("您的时间设置有误，请重新设置！", vbOKOnly, "定时关机")
             End If
         Else   '延时时间模式
             剩余文本框.Text = Val(延时分文本框.Text) * 60 + Val(延时秒文本框.Text) '获取剩余时间，如果是在连续相加的基础上
@@ -238,7 +238,7 @@ Public Class Form1
             Else
                 剩余时间标签.Text = "剩余时间(秒)"
                 剩余文本框.Text = 0
-                MsgBox("您的时间设置有误，请重新设置！", 0, "定时关机")
+                MsgBox("您的时间设置有误，请重新设置！", vbOKOnly, "定时关机")
             End If
         End If   '连续相加设定！就是like这样，延3分钟20秒触发关机倒计时
     End Sub
