@@ -47,25 +47,25 @@ Public Class Form1
     Friend Const EWX_FORCEIFHUNG As Integer = &H10
     ''' <summary>
     ''' Shutdown, reboot and power-off need SeShutdownPrivilege enabled on this process's token, so
-    ''' it is enabled before ExitWindowsEx. The results in sht are never checked, so a failed call
-    ''' is not reported.
+    ''' it is enabled before ExitWindowsEx. The results are never checked, so a failed call is not
+    ''' reported.
     ''' </summary>
     Private Shared Sub DoExitWin(ByVal flg As Integer)
         Dim hproc As IntPtr = GetCurrentProcess()
         Dim htok As IntPtr = IntPtr.Zero
-        Dim sht As Boolean = OpenProcessToken(hproc,
+        OpenProcessToken(hproc,
                                     TOKEN_ADJUST_PRIVILEGES Or TOKEN_QUERY, htok)
 
         Dim tkp As New TokPriv1Luid
         tkp.Count = 1
         tkp.Luid = 0
         tkp.Attr = SE_PRIVILEGE_ENABLED
-        sht = LookupPrivilegeValue(Nothing, SE_SHUTDOWN_NAME, tkp.Luid)
+        LookupPrivilegeValue(Nothing, SE_SHUTDOWN_NAME, tkp.Luid)
         ' Length 0 with two null pointers asks for no copy of the previous privilege state.
-        sht = AdjustTokenPrivileges(htok, False, tkp, 0,
+        AdjustTokenPrivileges(htok, False, tkp, 0,
                          IntPtr.Zero, IntPtr.Zero)
         CloseHandle(htok)
-        sht = ExitWindowsEx(flg, 0)
+        ExitWindowsEx(flg, 0)
     End Sub
     Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' A nonzero count means a task is running. Closing is refused until cancelling resets it
