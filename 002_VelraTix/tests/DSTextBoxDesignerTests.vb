@@ -1,7 +1,7 @@
 Public Class DSTextBoxDesignerTests
 
     ''' <summary>
-    ''' Job j: on a design surface the designer takes the control, sites the inner box for direct
+    ''' On a design surface the designer takes the control, sites the inner box for direct
     ''' editing and keeps the FilterAttributes names off the property list.
     ''' </summary>
     <Fact>
