@@ -15,13 +15,12 @@ Public Class 密码检查
             MsgBox("密码错误！您还有" & 次数 & "次机会重新输入", vbInformation, "错误")
             次数 -= 1
             Me.密码文本框.Text = ""
-            ' Body runs at most once because it resets the count; reached on the fourth
-            ' consecutive wrong entry.
-            Do Until 次数 >= 0
+            ' Reached on the fourth consecutive wrong entry.
+            If 次数 < 0 Then
                 Form1.取消定时按钮.Enabled = False
                 次数 = 3
                 Me.Close()
-            Loop
+            End If
             Exit Sub
 
         End If
